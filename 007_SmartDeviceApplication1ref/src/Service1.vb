@@ -22,9 +22,14 @@ Public Class Service1
     
     Public Sub New()
         MyBase.New
-        ' Fixed default endpoint; callers can set Url after construction to target another
-        ' host before any call is made.
-        Me.Url = "http://192.168.1.34/WebService1/service1.asmx"
+        ' The appSettings key "SmartDeviceApplication1.ref.Service1" gives the endpoint when it is
+        ' set; otherwise the fixed default is kept. Callers can still set Url before any call.
+        Dim urlSetting As String = System.Configuration.ConfigurationSettings.AppSettings("SmartDeviceApplication1.ref.Service1")
+        If (Not (urlSetting) Is Nothing) Then
+            Me.Url = String.Concat(urlSetting, "")
+        Else
+            Me.Url = "http://192.168.1.34/WebService1/service1.asmx"
+        End If
     End Sub
     
     '''<remarks/>
