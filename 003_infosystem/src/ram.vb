@@ -10,8 +10,7 @@ Public Class ram
         For Each objItem In objItems
             ' WMI reports Capacity in bytes for each module.
             temp = objItem("Capacity")
-            taille = temp
-            taille = taille + taille
+            taille = taille + temp
         Next
     End Sub
 
