@@ -24,7 +24,7 @@ Public Class Service1
         MyBase.New
         ' The appSettings key "SmartDeviceApplication1.ref.Service1" gives the endpoint when it is
         ' set; otherwise the fixed default is kept. Callers can still set Url before any call.
-        Dim urlSetting As String = System.Configuration.ConfigurationSettings.AppSettings("SmartDeviceApplication1.ref.Service1")
+        Dim urlSetting As String = System.Configuration.ConfigurationManager.AppSettings("SmartDeviceApplication1.ref.Service1")
         If (Not (urlSetting) Is Nothing) Then
             Me.Url = String.Concat(urlSetting, "")
         Else

@@ -14,6 +14,16 @@ Partial Public Class [Global]
 
     End Sub
 
+    'Requis par le Concepteur de composants
+    Private components As System.ComponentModel.IContainer
+
+    'REMARQUE : la procédure suivante est requise par le Concepteur de composants
+    'Elle peut être modifiée à l'aide du Concepteur de composants.
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container()
+    End Sub
+
 #End Region
 
     Sub Application_Start(ByVal sender As Object, ByVal e As EventArgs)

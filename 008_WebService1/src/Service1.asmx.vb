@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Web.Services
 
-<WebService(Namespace:="http://tempuri.org/")> _
+<WebService(Namespace:="http://192.168.1.34/WebService1/Service1")> _
 Partial Public Class Service1
     Inherits System.Web.Services.WebService
 
@@ -14,6 +14,16 @@ Partial Public Class Service1
         'REMARQUE : l'appel est requis par le Concepteur de services Web
         InitializeComponent()
 
+    End Sub
+
+    'Requis par le Concepteur de services Web
+    Private components As System.ComponentModel.IContainer
+
+    'REMARQUE : la procédure suivante est requise par le Concepteur de services Web
+    'Elle peut être modifiée à l'aide du Concepteur de services Web.
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container()
     End Sub
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -63,6 +73,10 @@ Partial Public Class Service1
     <WebMethod()> Public Function ajouttache(ByVal idrelais As Integer, ByVal desc As String, ByVal ladate As String)
         Dim lac As New BiblioBase.Action
         lac.AjouterAction(desc, ladate, idrelais)
+    End Function
+
+    <WebMethod(), SoapDocumentMethod("http://192.168.1.1/WebService1/Service1/Multiplie", RequestNamespace:="http://192.168.1.1/WebService1/Service1", ResponseNamespace:="http://192.168.1.1/WebService1/Service1")> Public Function Multiplie(ByVal a As Integer, ByVal b As Integer) As Integer
+        Return a * b
     End Function
 
 End Class
