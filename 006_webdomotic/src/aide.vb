@@ -34,6 +34,6 @@ Partial Public Class aide
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' This relative path resolves against the current directory, not Application.StartupPath.
-        Shell("gfx\fire.exe", AppWinStyle.MaximizedFocus)
+        Shell("gfx/fire.exe", AppWinStyle.MaximizedFocus)
     End Sub
 End Class

@@ -603,9 +603,9 @@ Partial Public Class configuration
     End Sub
 
     Private Sub bouton1onglet1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1onglet1.Click
-        ' The text boxes are passed as typed, empty strings included. The confirmation only
-        ' appears if ModifierMaison returns without throwing.
-        maison.ModifierMaison(textbox1onglet1.Text, textbox2onglet1.Text, textbox3onglet1.Text)
+        ' The text boxes are passed as typed, empty strings included, and the house keeps its COM
+        ' port. The confirmation only appears if ModifierMaison returns without throwing.
+        maison.ModifierMaison(textbox1onglet1.Text, textbox2onglet1.Text, textbox3onglet1.Text, maison.NumPortCom)
         ' 64 is MsgBoxStyle.Information.
         MsgBox("Les informations sur la configuration de l'application on été prises en compte", 64, "WebDomotic-Configuration")
     End Sub

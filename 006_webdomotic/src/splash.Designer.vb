@@ -14,6 +14,13 @@ Partial Class splash
     Friend WithEvents progression As System.Windows.Forms.ProgressBar
     Friend WithEvents Timer_progression As System.Windows.Forms.Timer
     Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents timer_maj As System.Windows.Forms.Timer
+    Friend WithEvents timer_capteur1 As System.Windows.Forms.Timer
+    Friend WithEvents timer_capteur2 As System.Windows.Forms.Timer
+    Friend WithEvents timer_capteur3 As System.Windows.Forms.Timer
+    Friend WithEvents timer_capteur4 As System.Windows.Forms.Timer
+    Friend WithEvents timer_capteur5 As System.Windows.Forms.Timer
+    Friend WithEvents timer_watchaction As System.Windows.Forms.Timer
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -27,6 +34,13 @@ Partial Class splash
         Me.progression = New System.Windows.Forms.ProgressBar
         Me.Timer_progression = New System.Windows.Forms.Timer(Me.components)
         Me.Label1 = New System.Windows.Forms.Label
+        Me.timer_maj = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_capteur1 = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_capteur2 = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_capteur3 = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_capteur4 = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_capteur5 = New System.Windows.Forms.Timer(Me.components)
+        Me.timer_watchaction = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
         '
         'progression

@@ -3,6 +3,8 @@ Option Explicit On
 
 Imports System.Threading
 Imports BibInterfaceSerie.ComInterface.CommandsManager
+Imports BibInterfaceSerie
+Imports BiblioBase
 
 ''' <summary>
 ''' Startup form. It fills the progress bar, then builds the tray menu and icon, starts the timers
@@ -28,6 +30,8 @@ Public Class splash
     Friend WithEvents mnu_planification As System.Windows.Forms.MenuItem
     Friend WithEvents mnu_aide As System.Windows.Forms.MenuItem
     Private contextMenu1 As ContextMenu
+    'La carte relais, ouverte sur le port COM de la maison
+    Friend carte As CarteSerie
     ''' <summary>
     ''' Configuration du timer et lancement de la barre de progression
     ''' </summary>
@@ -123,6 +127,8 @@ Public Class splash
             '***************************************************************************
             'Mise à jour dans la base
             '***************************************************************************
+            maj()
+            carte = New CarteSerie(maison.NumPortCom)
 
             'lancement des timers
             timer_capteur1.Start()
@@ -198,6 +204,50 @@ Public Class splash
         ' A new help window is created on every click, so several can be open at once.
         Dim frmAide As New aide
         frmAide.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Relevé d'un capteur sur la carte : les sondes de température (capteurs 1 à 3) sur la voie
+    ''' analogique 1, les sondes de lumière (capteurs 4 et 5) sur la voie 2
+    ''' </summary>
+    Private Sub timer_capteur_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timer_capteur1.Tick, timer_capteur2.Tick, timer_capteur3.Tick, timer_capteur4.Tick, timer_capteur5.Tick
+        Dim numero As Integer = Array.IndexOf(New Object() {timer_capteur1, timer_capteur2, timer_capteur3, timer_capteur4, timer_capteur5}, sender) + 1
+        Dim infos As InfosCarte = carte.Infos()
+        Dim valeur As Integer = infos.ValeurAnalogique1
+        If numero > 3 Then valeur = infos.ValeurAnalogique2
+        Dim releve As New Releve
+        releve.AjouterReleve(valeur.ToString, Now.ToString, numero)
+    End Sub
+
+    ''' <summary>
+    ''' Exécution des tâches planifiées arrivées à échéance : impulsion sur le relais (durée du relais
+    ''' en secondes), puis la tâche est marquée faite
+    ''' </summary>
+    Private Sub timer_watchaction_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timer_watchaction.Tick
+        Dim action As New BiblioBase.Action
+        'date, relais, numéro de chaque tâche à faire
+        Dim afaire(,) As String = action.ActionsNonFaites()
+        For i As Integer = 0 To afaire.GetUpperBound(0)
+            If CDate(afaire(i, 0)) <= Now Then
+                Dim relais As Integer = CInt(afaire(i, 1))
+                carte.OuvrirRelais(relais)
+                Thread.Sleep(CInt(New Relai(relais).Timing) * 1000)
+                carte.FermerRelais(relais)
+                action.MettreActionFaite(CInt(afaire(i, 2)))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Rechargement de la configuration, puis la période de relevé de chaque capteur (en minutes)
+    ''' </summary>
+    Private Sub timer_maj_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timer_maj.Tick
+        maj()
+        timer_capteur1.Interval = CInt(capteur1.Timing) * 60000
+        timer_capteur2.Interval = CInt(capteur2.Timing) * 60000
+        timer_capteur3.Interval = CInt(capteur3.Timing) * 60000
+        timer_capteur4.Interval = CInt(capteur4.Timing) * 60000
+        timer_capteur5.Interval = CInt(capteur5.Timing) * 60000
     End Sub
 
 End Class
