@@ -158,7 +158,9 @@ Public Class splash
     ''' Bouton quitter
     ''' </summary>
     Private Sub menuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem1.Click
-        ' End then stops the process at once, without raising form closing events.
+        ' End then stops the process at once, without raising form closing events. The icon is
+        ' disposed first: under Mono its finalizer would otherwise hang the exit.
+        notifyIcon1.Dispose()
         notifyIcon1 = Nothing
         End
     End Sub
