@@ -21,6 +21,8 @@ Module Hote
         Dim origine As Object = champ.GetValue(Nothing)
         Dim premier As New SmartDeviceApplication1.ref.Service1
         champ.SetValue(Nothing, origine)
+        ' Aucun test n'appelle l'adresse fixe du proxy
+        If Not New SmartDeviceApplication1.ref.Service1().Url.StartsWith("http://localhost:") Then Throw New InvalidOperationException("Url du service hors de cette machine")
         prepare = True
     End Sub
 
