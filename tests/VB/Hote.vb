@@ -71,6 +71,8 @@ Module Hote
             lesplash = New splash
             lesplash.Show()
             Attendre(Function() lesplash.progression.Value = 100 AndAlso Not lesplash.Visible)
+            ' L'icône quitte la zone de notification avec les tests, comme par Quitter
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() porteur.Invoke(Sub() lesplash.notifyIcon1.Dispose())
         End If
         Return lesplash
     End Function
