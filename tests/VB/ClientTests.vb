@@ -7,10 +7,6 @@ Public Class ClientTests
         PreparerConfiguration()
     End Sub
 
-    Private Function Colonne(ByVal grille As DataGrid, ByVal nom As String) As Object()
-        Return CType(grille.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r(nom)).ToArray()
-    End Function
-
     <Fact>
     Public Sub Form1MontreLesRelevesDUnePeriodeEtLesTachesAFaire()
         SurLeFilUI(Sub()
@@ -28,16 +24,16 @@ Public Class ClientTests
                        f.ComboBox2.SelectedIndex = 0
                        f.Button1.PerformClick()
                        Assert.Equal(New Capteur(5).Nom, f.Label4.Text)
-                       Assert.Equal(New Object() {3D}, Colonne(f.DataGrid1, "valeur_releve"))
+                       Assert.Equal(New Object() {3D}, Lignes(CType(f.DataGrid1.DataSource, DataTable), "valeur_releve"))
                        f.ComboBox2.SelectedIndex = 1
                        f.Button1.PerformClick()
-                       Assert.Equal(2, Colonne(f.DataGrid1, "valeur_releve").Length)
+                       Assert.Equal(2, Lignes(CType(f.DataGrid1.DataSource, DataTable), "valeur_releve").Length)
                        f.Button2.PerformClick()
-                       Assert.Contains(nom, Colonne(f.DataGrid1, "nom_action"))
+                       Assert.Contains(nom, Lignes(CType(f.DataGrid1.DataSource, DataTable), "nom_action"))
 
                        f.Close()
                        releve.EffacerReleve()
-                       Dim ligne As DataRow = taches.RecupererActionsNonFaites().Tables(0).Select("nom_action = '" & nom & "'")(0)
+                       Dim ligne As DataRow = Tache(True, nom)
                        taches.SupprimerAction(CInt(ligne("id_action")))
                    End Sub)
     End Sub
@@ -57,7 +53,7 @@ Public Class ClientTests
                        f.Button1.PerformClick()
 
                        Dim taches As New BiblioBase.Action
-                       Dim ligne As DataRow = taches.RecupererActionsNonFaites().Tables(0).Select("nom_action = '" & nom & "'")(0)
+                       Dim ligne As DataRow = Tache(True, nom)
                        Assert.Equal(3, CInt(ligne("relai")))
                        Assert.Equal(New Date(Now.Year, 11, 20, 9, 15, 0), CDate(ligne("date_action")))
                        taches.SupprimerAction(CInt(ligne("id_action")))

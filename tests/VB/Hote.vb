@@ -110,6 +110,18 @@ Module Hote
         GetType(Timer).GetMethod("OnTick", Tout).Invoke(minuterie, New Object() {EventArgs.Empty})
     End Sub
 
+    Function Lignes(ByVal table As DataTable, ByVal colonne As Object) As Object()
+        Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(colonne)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' La tâche de ce nom parmi les tâches à faire ou parmi les faites, Nothing si elle n'y est pas
+    ''' </summary>
+    Function Tache(ByVal pendantes As Boolean, ByVal nom As String) As DataRow
+        Dim ds As DataSet = If(pendantes, New BiblioBase.Action().RecupererActionsNonFaites(), New BiblioBase.Action().RecupererActionsFaites())
+        Return ds.Tables(0).Rows.Cast(Of DataRow)().SingleOrDefault(Function(r) CStr(r("nom_action")) = nom)
+    End Function
+
     Function Etat() As Integer
         Dim valeur As Integer = -1
         Integer.TryParse(File.ReadAllText("/tmp/webdomotic/COM1.etat"), valeur)

@@ -4,10 +4,6 @@ Public Class ServiceTests
         PreparerConfiguration()
     End Sub
 
-    Private Function Valeurs(ByVal ds As DataSet) As Decimal()
-        Return ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r("valeur_releve"))).ToArray()
-    End Function
-
     <Fact>
     Public Sub LesRelevesDUnCapteurSuiventLaPeriodeDemandee()
         Dim releve As New BiblioBase.Releve
@@ -19,12 +15,12 @@ Public Class ServiceTests
         releve.AjouterReleve("5", CStr(Now.AddHours(-1)), 3)
 
         Dim service As New SmartDeviceApplication1.ref.Service1
-        Assert.Equal(New Decimal() {1}, Valeurs(service.recupcapteurtoday(2)))
-        Assert.Equal(New Decimal() {1, 2}, Valeurs(service.recupcapteursemaine(2)).OrderBy(Function(v) v))
-        Assert.DoesNotContain(4D, Valeurs(service.recupcapteurmois(2)))
-        Assert.Contains(1D, Valeurs(service.recupcapteurmois(2)))
+        Assert.Equal(New Object() {1D}, Lignes(service.recupcapteurtoday(2).Tables(0), "valeur_releve"))
+        Assert.Equal(New Decimal() {1, 2}, Lignes(service.recupcapteursemaine(2).Tables(0), "valeur_releve").Cast(Of Decimal)().OrderBy(Function(v) v))
+        Assert.DoesNotContain(4D, Lignes(service.recupcapteurmois(2).Tables(0), "valeur_releve"))
+        Assert.Contains(1D, Lignes(service.recupcapteurmois(2).Tables(0), "valeur_releve"))
         Dim appel As IAsyncResult = service.Beginrecupcapteurtoday(3, Nothing, Nothing)
-        Assert.Equal(New Decimal() {5}, Valeurs(service.Endrecupcapteurtoday(appel)))
+        Assert.Equal(New Object() {5D}, Lignes(service.Endrecupcapteurtoday(appel).Tables(0), "valeur_releve"))
         releve.EffacerReleve()
     End Sub
 
@@ -36,7 +32,7 @@ Public Class ServiceTests
         Dim nom As String = "service " & Guid.NewGuid().ToString()
         Dim quand As New Date(2030, 1, 2, 3, 4, 0)
         service.ajouttache(3, nom, CStr(quand))
-        Dim ligne As DataRow = New BiblioBase.Action().RecupererActionsNonFaites().Tables(0).Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("nom_action")) = nom)
+        Dim ligne As DataRow = Tache(True, nom)
         Assert.Equal(3, CInt(ligne("relai")))
         Assert.Equal(quand, CDate(ligne("date_action")))
         Assert.Contains(nom, service.renvoistachesafaire().Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("nom_action"))))

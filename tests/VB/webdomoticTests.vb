@@ -2,15 +2,6 @@ Imports BiblioBase
 
 Public Class webdomoticTests
 
-    Private Function Lignes(ByVal table As DataTable, ByVal colonne As Object) As Object()
-        Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(colonne)).ToArray()
-    End Function
-
-    Private Function Action(ByVal pendantes As Boolean, ByVal nom As String) As DataRow
-        Dim ds As DataSet = If(pendantes, New BiblioBase.Action().RecupererActionsNonFaites(), New BiblioBase.Action().RecupererActionsFaites())
-        Return ds.Tables(0).Rows.Cast(Of DataRow)().SingleOrDefault(Function(r) CStr(r("nom_action")) = nom)
-    End Function
-
     <Fact>
     Public Sub LeSplashChargeLaBaseOuvreLaCarteEtLanceLesMinuteries()
         SurLeFilUI(Sub()
@@ -60,8 +51,8 @@ Public Class webdomoticTests
                        guet.Join()
                        Assert.Contains(1, vus)
                        Assert.Equal(0, Etat())
-                       Assert.NotNull(Action(False, echue))
-                       Dim restante As DataRow = Action(True, avenir)
+                       Assert.NotNull(Tache(False, echue))
+                       Dim restante As DataRow = Tache(True, avenir)
                        Assert.NotNull(restante)
                        taches.SupprimerAction(CInt(restante("id_action")))
                        taches.EffacerActionsFaites()
@@ -116,14 +107,14 @@ Public Class webdomoticTests
                        Dim afaire As String = "à faire " & Guid.NewGuid().ToString()
                        taches.AjouterAction(faite, CStr(Now.AddDays(1)), 1)
                        taches.AjouterAction(afaire, CStr(Now.AddDays(1)), 1)
-                       taches.MettreActionFaite(CInt(Action(True, faite)("id_action")))
+                       taches.MettreActionFaite(CInt(Tache(True, faite)("id_action")))
                        config.Show()
                        config.tabctl.SelectedIndex = 3
                        Cliquer(config, "bouton1onglet4")
                        Assert.Empty(releve.RecupererTable(3, "01/01/2001").Tables(0).Rows)
                        Cliquer(config, "bouton2onglet4")
-                       Assert.Null(Action(False, faite))
-                       Dim restante As DataRow = Action(True, afaire)
+                       Assert.Null(Tache(False, faite))
+                       Dim restante As DataRow = Tache(True, afaire)
                        Assert.NotNull(restante)
                        taches.SupprimerAction(CInt(restante("id_action")))
                        config.Hide()
@@ -164,7 +155,7 @@ Public Class webdomoticTests
                        Dim afaire As String = "à faire " & Guid.NewGuid().ToString()
                        taches.AjouterAction(faite, CStr(Now.AddDays(1)), 1)
                        taches.AjouterAction(afaire, CStr(Now.AddDays(1)), 1)
-                       taches.MettreActionFaite(CInt(Action(True, faite)("id_action")))
+                       taches.MettreActionFaite(CInt(Tache(True, faite)("id_action")))
                        Demarrer()
                        tachesplan.Show()
                        Assert.Contains(afaire, Lignes(CType(tachesplan.DataGrid1.DataSource, DataTable), 1))
@@ -179,16 +170,16 @@ Public Class webdomoticTests
                        ajout.minutes.Value = 30
                        ajout.cbo_relais.SelectedItem = globales.relais2.Nom
                        ajout.btn_valid.PerformClick()
-                       Dim ajoutee As DataRow = Action(True, nom)
+                       Dim ajoutee As DataRow = Tache(True, nom)
                        Assert.Equal(2, CInt(ajoutee("relai")))
                        Assert.Equal(New Date(2031, 7, 14, 8, 30, 0), CDate(ajoutee("date_action")))
 
                        Dim table As DataTable = CType(tachesplan.DataGrid1.DataSource, DataTable)
                        tachesplan.DataGrid1.CurrentRowIndex = Array.IndexOf(Lignes(table, 1), nom)
                        Cliquer(tachesplan, "mnusupp")
-                       Assert.Null(Action(True, nom))
+                       Assert.Null(Tache(True, nom))
 
-                       taches.SupprimerAction(CInt(Action(True, afaire)("id_action")))
+                       taches.SupprimerAction(CInt(Tache(True, afaire)("id_action")))
                        taches.EffacerActionsFaites()
                        tachesplan.Hide()
                    End Sub)
