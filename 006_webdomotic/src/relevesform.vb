@@ -152,6 +152,7 @@ Public Class relevesform
         ' If the DataSet has no table named "releve", the indexer returns Nothing and the grid is
         ' left empty.
         grid1.DataSource = a.Tables("releve")
+        a.Tables("releve").DefaultView.AllowNew = False
     End Sub
     Private Sub semaine()
         Dim nom As Integer
@@ -168,6 +169,7 @@ Public Class relevesform
         Dim a As New DataSet
         a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
         grid1.DataSource = a.Tables("releve")
+        a.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
     Private Sub mois()
@@ -185,6 +187,7 @@ Public Class relevesform
         Dim a As New DataSet
         a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
         grid1.DataSource = a.Tables("releve")
+        a.Tables("releve").DefaultView.AllowNew = False
     End Sub
 
     Private Sub jours()
@@ -202,6 +205,7 @@ Public Class relevesform
         Dim a As New DataSet
         a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
         grid1.DataSource = a.Tables("releve")
+        a.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
     Private Sub tous()
@@ -218,6 +222,7 @@ Public Class relevesform
         ' reads the same day-first or month-first.
         a = interface_releve.RecupererTable(nom, "01/01/2001")
         grid1.DataSource = a.Tables("releve")
+        a.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
 

@@ -76,6 +76,9 @@ Public Class taches
         DataGrid1.ColumnHeadersVisible = True
         DataGrid1.ReadOnly = True
         DataGrid2.DataSource = donnesb.Tables(0)
+        'grilles en lecture seule : pas de ligne nouvelle
+        donnes.Tables(0).DefaultView.AllowNew = False
+        donnesb.Tables(0).DefaultView.AllowNew = False
 
     End Sub
 
@@ -120,6 +123,8 @@ Public Class taches
         'on rempli les 2 grilles
         DataGrid1.DataSource = donnes.Tables(0)
         DataGrid2.DataSource = donnesb.Tables(0)
+        donnes.Tables(0).DefaultView.AllowNew = False
+        donnesb.Tables(0).DefaultView.AllowNew = False
 
     End Sub
 

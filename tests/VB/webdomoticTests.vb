@@ -148,6 +148,20 @@ Public Class webdomoticTests
     End Sub
 
     <Fact>
+    Public Sub LaGrilleDesRelevesVideSeLaisseCliquer()
+        SurLeFilUI(Sub()
+                       Dim releve As New Releve
+                       releve.EffacerReleve()
+                       Cliquer(Demarrer(), "mnu_derniersreleves")
+                       releves.opt_capteur3.Checked = True
+                       releves.grid1.Focus()
+                       Assert.True(releves.grid1.Focused)
+                       Assert.Empty(CType(releves.grid1.DataSource, DataTable).Rows)
+                       releves.Hide()
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LesTachesSeListentSAjoutentEtSeSuppriment()
         SurLeFilUI(Sub()
                        Dim taches As New BiblioBase.Action
@@ -182,6 +196,29 @@ Public Class webdomoticTests
                        taches.SupprimerAction(CInt(Tache(True, afaire)("id_action")))
                        taches.EffacerActionsFaites()
                        tachesplan.Hide()
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SansAucuneTacheLesGrillesSOuvrentEtSupprimerEstInactif()
+        SurLeFilUI(Sub()
+                       ' ni tâche à faire ni tâche faite ; les tâches à faire sont remises à la fin
+                       Dim taches As New BiblioBase.Action
+                       Dim pendantes As DataTable = taches.RecupererActionsNonFaites().Tables(0)
+                       For Each ligne As DataRow In pendantes.Rows
+                           taches.SupprimerAction(CInt(ligne("id_action")))
+                       Next
+                       taches.EffacerActionsFaites()
+                       Cliquer(Demarrer(), "mnu_planification")
+                       tachesplan.DataGrid1.Focus()
+                       tachesplan.DataGrid2.Focus()
+                       Assert.True(tachesplan.DataGrid2.Focused)
+                       GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tachesplan.menucont, New Object() {EventArgs.Empty})
+                       Assert.False(tachesplan.mnusupp.Enabled)
+                       tachesplan.Hide()
+                       For Each ligne As DataRow In pendantes.Rows
+                           taches.AjouterAction(CStr(ligne("nom_action")), CStr(ligne("date_action")), CInt(ligne("relai")))
+                       Next
                    End Sub)
     End Sub
 
