@@ -2,7 +2,7 @@ Partial Class configuration
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 
-        Hide()
+        If disposing Then Hide()
     End Sub
 
 #Region " Windows Form Designer generated code "

@@ -3,7 +3,7 @@ Partial Class relevesform
     Inherits System.Windows.Forms.Form
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Me.Hide()
+        If disposing Then Me.Hide()
     End Sub
         Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
         Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox

@@ -2,7 +2,7 @@ Partial Class taches
     Inherits System.Windows.Forms.Form
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-        Me.Hide()
+        If disposing Then Me.Hide()
     End Sub
 
     Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid

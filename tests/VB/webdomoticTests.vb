@@ -223,6 +223,22 @@ Public Class webdomoticTests
     End Sub
 
     <Fact>
+    Public Sub LeFinaliseurNeCachePasLesFenetresOuvertes()
+        SurLeFilUI(Sub()
+                       ' Dispose(False) est l'appel du finaliseur, à la sortie par Quitter
+                       Dim s As splash = Demarrer()
+                       For Each menu As String In {"mnu_derniersreleves", "mnu_planification", "mnu_config"}
+                           Cliquer(s, menu)
+                       Next
+                       For Each fenetre As Form In {releves, tachesplan, config}
+                           GetType(Form).GetMethod("Dispose", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenetre, New Object() {False})
+                           Assert.True(fenetre.Visible, fenetre.Name)
+                           fenetre.Hide()
+                       Next
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LAideMontreLeSystemeLeProcesseurEtLaMemoire()
         SurLeFilUI(Sub()
                        Dim fenetre As New aide
