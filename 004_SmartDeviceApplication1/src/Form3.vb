@@ -19,12 +19,14 @@ Partial Public Class Form3
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Each field is subtracted, then replaced by the chosen value. AddMonths clamps the day,
-        ' so day 31 with month 4 gives 30 April, and month 0 gives December of last year.
+        ' Each field is subtracted, then replaced by the chosen value. The day is set in December
+        ' of the year before, then AddMonths clamps it, so day 31 with month 4 gives 30 April, and
+        ' month 0 gives December of the year before the chosen one.
         Dim dstart As Date = Now
+        dstart = dstart.AddYears(NumericUpDown3.Value - dstart.Year)
+        dstart = dstart.AddMonths(-dstart.Month)
         dstart = dstart.AddDays(-dstart.Day)
         dstart = dstart.AddDays(NumericUpDown1.Value)
-        dstart = dstart.AddMonths(-dstart.Month)
         dstart = dstart.AddMonths(NumericUpDown2.Value)
         dstart = dstart.AddHours(-dstart.Hour)
         dstart = dstart.AddHours(NumericUpDown4.Value)

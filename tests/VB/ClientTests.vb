@@ -44,8 +44,10 @@ Public Class ClientTests
                        Dim nom As String = "Form3 " & Guid.NewGuid().ToString()
                        Dim f As New Form3
                        f.Show()
-                       f.NumericUpDown1.Value = 20
-                       f.NumericUpDown2.Value = 11
+                       ' le 31 avril de l'an prochain : l'année choisie, et le jour ramené au 30
+                       f.NumericUpDown1.Value = 31
+                       f.NumericUpDown2.Value = 4
+                       f.NumericUpDown3.Value = Now.Year + 1
                        f.NumericUpDown4.Value = 9
                        f.NumericUpDown5.Value = 15
                        f.ComboBox1.SelectedItem = "Relai 3"
@@ -55,7 +57,7 @@ Public Class ClientTests
                        Dim taches As New BiblioBase.Action
                        Dim ligne As DataRow = Tache(True, nom)
                        Assert.Equal(3, CInt(ligne("relai")))
-                       Assert.Equal(New Date(Now.Year, 11, 20, 9, 15, 0), CDate(ligne("date_action")))
+                       Assert.Equal(New Date(Now.Year + 1, 4, 30, 9, 15, 0), CDate(ligne("date_action")))
                        taches.SupprimerAction(CInt(ligne("id_action")))
                    End Sub)
     End Sub
