@@ -27,8 +27,9 @@ Partial Public Class aide
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Shell raises an exception if the browser executable is missing.
-        Shell("c:\Program files\Internet Explorer\iexplore.exe " & Application.StartupPath & "\docs\sommaire.html", AppWinStyle.MaximizedFocus)
+        ' Shell raises an exception if the browser executable is missing. The page's path is
+        ' quoted, so a folder with spaces stays one argument.
+        Shell("c:\Program files\Internet Explorer\iexplore.exe """ & Application.StartupPath & "\docs\sommaire.html""", AppWinStyle.MaximizedFocus)
     End Sub
 
 

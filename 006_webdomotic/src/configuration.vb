@@ -291,7 +291,7 @@ Partial Public Class configuration
         ' 528-pixel height of tabctl.
         cadre5onglet2.Location = New Point(1, 401)
         cadre5onglet2.Size = New Size(535, 100)
-        cadre5onglet2.Text = "Sonde de lumière 1"
+        cadre5onglet2.Text = "Sonde de lumière 2"
         label1cadre5onglet2.Text = "Nom du capteur :"
         label1cadre5onglet2.Size = New Size(100, 16)
         label1cadre5onglet2.Location = New Point(7, 420)
@@ -655,34 +655,39 @@ Partial Public Class configuration
     End Sub
 
     Private Sub bouton1cadre1onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre1onglet2.Click
-        ' CInt is evaluated before ModifierCapteur is called. Empty or non-numeric text throws
-        ' InvalidCastException and values beyond Int32 throw OverflowException; in either case
-        ' nothing is saved and no message appears. A decimal is rounded to even, so 2.5 gives 2
+        ' Empty or non-numeric text is refused with a message and nothing is saved. CInt is
+        ' evaluated before ModifierCapteur is called, so values beyond Int32 throw
+        ' OverflowException and nothing is saved. A decimal is rounded to even, so 2.5 gives 2
         ' and 3.5 gives 4, and the decimal separator follows the current culture.
+        If Not IsNumeric(textbox3cadre1onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         capteur1.ModifierCapteur(1, textbox1cadre1onglet2.Text, textbox2cadre1onglet2.Text, CInt(textbox3cadre1onglet2.Text), 1)
         MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre2onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre2onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 2.
+        If Not IsNumeric(textbox3cadre2onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         capteur2.ModifierCapteur(2, textbox1cadre2onglet2.Text, textbox2cadre2onglet2.Text, CInt(textbox3cadre2onglet2.Text), 1)
         MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre3onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre3onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 3.
+        If Not IsNumeric(textbox3cadre3onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         capteur3.ModifierCapteur(3, textbox1cadre3onglet2.Text, textbox2cadre3onglet2.Text, CInt(textbox3cadre3onglet2.Text), 1)
         MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre4onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre4onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 4.
+        If Not IsNumeric(textbox3cadre4onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         capteur4.ModifierCapteur(4, textbox1cadre4onglet2.Text, textbox2cadre4onglet2.Text, CInt(textbox3cadre4onglet2.Text), 1)
         MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre5onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre5onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 5.
+        If Not IsNumeric(textbox3cadre5onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         capteur5.ModifierCapteur(5, textbox1cadre5onglet2.Text, textbox2cadre5onglet2.Text, CInt(textbox3cadre5onglet2.Text), 1)
         MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
@@ -691,6 +696,7 @@ Partial Public Class configuration
         ' ModifierRelai takes name, pulse length, then description, which differs from the
         ' on-screen order. CInt on the pulse text follows the same rules as in the sensor
         ' handlers.
+        If Not IsNumeric(textbox3cadre1onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         relais1.ModifierRelai(1, textbox1cadre1onglet3.Text, CInt(textbox3cadre1onglet3.Text), textbox2cadre1onglet3.Text, 1)
         MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
@@ -698,6 +704,7 @@ Partial Public Class configuration
     Private Sub bouton1cadre2onglet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre2onglet3.Click
         ' Same argument order and conversion rules as relay 1; the first argument matches the
         ' frame number, 2.
+        If Not IsNumeric(textbox3cadre2onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         relais2.ModifierRelai(2, textbox1cadre2onglet3.Text, CInt(textbox3cadre2onglet3.Text), textbox2cadre2onglet3.Text, 1)
         MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub
@@ -705,6 +712,7 @@ Partial Public Class configuration
     Private Sub bouton1cadre3onglet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre3onglet3.Click
         ' Same argument order and conversion rules as relay 1; the first argument matches the
         ' frame number, 3.
+        If Not IsNumeric(textbox3cadre3onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
         relais3.ModifierRelai(3, textbox1cadre3onglet3.Text, CInt(textbox3cadre3onglet3.Text), textbox2cadre3onglet3.Text, 1)
         MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
     End Sub

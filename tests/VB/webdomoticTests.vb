@@ -81,6 +81,9 @@ Public Class webdomoticTests
                        config.tabctl.SelectedIndex = 1
                        Saisir(config, "textbox3cadre2onglet2", "9")
                        Cliquer(config, "bouton1cadre2onglet2")
+                       ' un timing vide est refusé par un message : le 9 reste
+                       Saisir(config, "textbox3cadre2onglet2", "")
+                       Cliquer(config, "bouton1cadre2onglet2")
                        config.tabctl.SelectedIndex = 2
                        Saisir(config, "textbox1cadre3onglet3", "Relai essai")
                        Cliquer(config, "bouton1cadre3onglet3")
