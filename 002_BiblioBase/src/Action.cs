@@ -54,18 +54,23 @@ namespace BiblioBase
 			string sql = "INSERT INTO Action VALUES(@nom,@date,0, @relai)";
 			ConnexionBase conn = new ConnexionBase();
 
-			SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
-			Adp.SelectCommand.Parameters.AddWithValue("@nom", Nom ?? "");
-			Adp.SelectCommand.Parameters.AddWithValue("@date", Date ?? "");
-			Adp.SelectCommand.Parameters.AddWithValue("@relai", IdRelai);
-			DataSet Ds = new DataSet();
+			try
+			{
+				SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
+				Adp.SelectCommand.Parameters.AddWithValue("@nom", Nom ?? "");
+				Adp.SelectCommand.Parameters.AddWithValue("@date", Date ?? "");
+				Adp.SelectCommand.Parameters.AddWithValue("@relai", IdRelai);
+				DataSet Ds = new DataSet();
 
-			// The adapter is used only to execute the INSERT.
-			Adp.Fill(Ds,"actions");//plus besoin du dateset renvoyé pour l'insert!
+				// The adapter is used only to execute the INSERT.
+				Adp.Fill(Ds,"actions");//plus besoin du dateset renvoyé pour l'insert!
 		
-			Ds.Clear();//efface tout!
-
-			conn.Deconnecter();
+				Ds.Clear();//efface tout!
+			}
+			finally
+			{
+				conn.Deconnecter();
+			}
 		}
 		
 		//Suppression d'une action de la table action

@@ -22,18 +22,23 @@ namespace BiblioBase
 			string sql = "SELECT * FROM Capteur WHERE id_capteur=@num";
 			ConnexionBase conn = new ConnexionBase();
 
-			SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
-			Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
-			DataSet Ds = new DataSet();
+			try
+			{
+				SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
+				Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
+				DataSet Ds = new DataSet();
 
-			Adp.Fill(Ds,"Capteurs");
+				Adp.Fill(Ds,"Capteurs");
 			
-			Id = Ds.Tables["Capteurs"].Rows[0][0].ToString();
-			Nom = Ds.Tables["Capteurs"].Rows[0][1].ToString();
-			Lieu = Ds.Tables["Capteurs"].Rows[0][2].ToString();
-			Timing = Ds.Tables["Capteurs"].Rows[0][3].ToString();
-
-			conn.Deconnecter();
+				Id = Ds.Tables["Capteurs"].Rows[0][0].ToString();
+				Nom = Ds.Tables["Capteurs"].Rows[0][1].ToString();
+				Lieu = Ds.Tables["Capteurs"].Rows[0][2].ToString();
+				Timing = Ds.Tables["Capteurs"].Rows[0][3].ToString();
+			}
+			finally
+			{
+				conn.Deconnecter();
+			}
 		}
  		/// <summary>
  		/// Updates the sensor named by the Num argument, not by the loaded Id. The fields of this

@@ -25,23 +25,28 @@ namespace BiblioBase
 			string sql = "SELECT * FROM Maison WHERE id_maison=@num";
 			ConnexionBase conn = new ConnexionBase();
 
-			SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
-			Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
-			DataSet Ds = new DataSet();
+			try
+			{
+				SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
+				Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
+				DataSet Ds = new DataSet();
 
-			Adp.Fill(Ds,"Maisons");
+				Adp.Fill(Ds,"Maisons");
 			
-			// Columns are read by position, so they depend on the column order of Maison: id,
-			// name, user, password, COM port.
-			Id = Ds.Tables["Maisons"].Rows[0][0].ToString();
-			Nom = Ds.Tables["Maisons"].Rows[0][1].ToString();
-			Utilisateur = Ds.Tables["Maisons"].Rows[0][2].ToString();
-			MotDePasse = Ds.Tables["Maisons"].Rows[0][3].ToString();
-			NumPortCom = Convert.ToInt32(Ds.Tables["Maisons"].Rows[0][4]);
+				// Columns are read by position, so they depend on the column order of Maison: id,
+				// name, user, password, COM port.
+				Id = Ds.Tables["Maisons"].Rows[0][0].ToString();
+				Nom = Ds.Tables["Maisons"].Rows[0][1].ToString();
+				Utilisateur = Ds.Tables["Maisons"].Rows[0][2].ToString();
+				MotDePasse = Ds.Tables["Maisons"].Rows[0][3].ToString();
+				NumPortCom = Convert.ToInt32(Ds.Tables["Maisons"].Rows[0][4]);
 
-			Ds.Clear();
-
-			conn.Deconnecter();
+				Ds.Clear();
+			}
+			finally
+			{
+				conn.Deconnecter();
+			}
 		}
 		/// <summary>
 		/// The row is found through the Id field loaded by the constructor, not through a

@@ -23,19 +23,25 @@ namespace BiblioBase
 			string sql = "SELECT * FROM Relai WHERE id_relai=@num";
 			ConnexionBase conn = new ConnexionBase();
 
-			SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
-			Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
-			DataSet Ds = new DataSet();
+			try
+			{
+				SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
+				Adp.SelectCommand.Parameters.AddWithValue("@num", Num);
+				DataSet Ds = new DataSet();
 
-			Adp.Fill(Ds,"Relais");
+				Adp.Fill(Ds,"Relais");
 			
-			Id = Ds.Tables["Relais"].Rows[0][0].ToString();
-			Nom = Ds.Tables["Relais"].Rows[0][1].ToString();
-			Timing = Ds.Tables["Relais"].Rows[0][2].ToString();
-			Description = Ds.Tables["Relais"].Rows[0][3].ToString();
+				Id = Ds.Tables["Relais"].Rows[0][0].ToString();
+				Nom = Ds.Tables["Relais"].Rows[0][1].ToString();
+				Timing = Ds.Tables["Relais"].Rows[0][2].ToString();
+				Description = Ds.Tables["Relais"].Rows[0][3].ToString();
 
-			Ds.Clear();
-			conn.Deconnecter();
+				Ds.Clear();
+			}
+			finally
+			{
+				conn.Deconnecter();
+			}
 		}
 		/// <summary>
 		/// Targets the relay given by Num rather than the loaded Id. The fields of this instance

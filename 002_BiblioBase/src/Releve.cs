@@ -69,6 +69,9 @@ namespace BiblioBase
 			string sql;
 			ConnexionBase conn = new ConnexionBase();
 
+			// Each case closes the connection before returning; an exception closes it here.
+			try
+			{
 			switch (Type)//switch en fonction du type de statistiques voulues
 			{
 				case 'A'://toutes les valeurs (A comme All)
@@ -208,6 +211,12 @@ namespace BiblioBase
 					decimal[] Tableau4 = new Decimal[0];
 					conn.Deconnecter();
 					return Tableau4;
+			}
+			}
+			catch
+			{
+				conn.Deconnecter();
+				throw;
 			}
 		}
 	}
