@@ -223,14 +223,14 @@ Public Class splash
 
     ''' <summary>
     ''' Exécution des tâches planifiées arrivées à échéance : impulsion sur le relais (durée du relais
-    ''' en secondes), puis la tâche est marquée faite
+    ''' en secondes), puis la tâche est marquée faite. Une tâche sans relais (0) reste à faire
     ''' </summary>
     Private Sub timer_watchaction_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timer_watchaction.Tick
         Dim action As New BiblioBase.Action
         'date, relais, numéro de chaque tâche à faire
         Dim afaire(,) As String = action.ActionsNonFaites()
         For i As Integer = 0 To afaire.GetUpperBound(0)
-            If CDate(afaire(i, 0)) <= Now Then
+            If CDate(afaire(i, 0)) <= Now AndAlso CInt(afaire(i, 1)) > 0 Then
                 Dim relais As Integer = CInt(afaire(i, 1))
                 carte.OuvrirRelais(relais)
                 Thread.Sleep(CInt(New Relai(relais).Timing) * 1000)

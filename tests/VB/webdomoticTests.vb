@@ -36,6 +36,9 @@ Public Class webdomoticTests
                        Dim avenir As String = "à venir " & Guid.NewGuid().ToString()
                        taches.AjouterAction(echue, CStr(Now.AddMinutes(-1)), 1)
                        taches.AjouterAction(avenir, CStr(Now.AddDays(1)), 1)
+                       ' une tâche échue sans relais reste à faire, sans arrêter le programme
+                       Dim sansrelais As String = "sans relais " & Guid.NewGuid().ToString()
+                       taches.AjouterAction(sansrelais, CStr(Now.AddMinutes(-1)), 0)
                        Dim vus As New Concurrent.ConcurrentBag(Of Integer)
                        Dim fini As Boolean
                        Dim guet As New Threading.Thread(Sub()
@@ -55,6 +58,7 @@ Public Class webdomoticTests
                        Dim restante As DataRow = Tache(True, avenir)
                        Assert.NotNull(restante)
                        taches.SupprimerAction(CInt(restante("id_action")))
+                       taches.SupprimerAction(CInt(Tache(True, sansrelais)("id_action")))
                        taches.EffacerActionsFaites()
 
                        ' la période de relevé suit le Timing du capteur, en minutes
