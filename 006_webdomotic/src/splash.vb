@@ -230,8 +230,8 @@ Public Class splash
         'date, relais, numéro de chaque tâche à faire
         Dim afaire(,) As String = action.ActionsNonFaites()
         For i As Integer = 0 To afaire.GetUpperBound(0)
-            If CDate(afaire(i, 0)) <= Now AndAlso CInt(afaire(i, 1)) > 0 Then
-                Dim relais As Integer = CInt(afaire(i, 1))
+            Dim relais As Integer = CInt(afaire(i, 1))
+            If CDate(afaire(i, 0)) <= Now AndAlso relais > 0 Then
                 carte.OuvrirRelais(relais)
                 Thread.Sleep(CInt(New Relai(relais).Timing) * 1000)
                 carte.FermerRelais(relais)
