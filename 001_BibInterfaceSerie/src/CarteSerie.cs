@@ -28,7 +28,7 @@ namespace BibInterfaceSerie
             //Reset du numero de valeur, il s'agit d'une variable pour
             this.numero_valeur = 0;
             //Initialisation de l'etat des relais... A tout a zero!
-            this.EtatRelais = 0 | 0;
+            this.EtatRelais = 0;
             //Nous sommes prets, on ouvre la carte serie!
             base.Open();
         }
