@@ -2,7 +2,6 @@ Option Strict On
 Option Explicit On 
 
 Imports System.Threading
-Imports BibInterfaceSerie.ComInterface.CommandsManager
 Imports BibInterfaceSerie
 Imports BiblioBase
 
