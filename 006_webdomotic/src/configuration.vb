@@ -606,8 +606,7 @@ Partial Public Class configuration
         ' The text boxes are passed as typed, empty strings included, and the house keeps its COM
         ' port. The confirmation only appears if ModifierMaison returns without throwing.
         maison.ModifierMaison(textbox1onglet1.Text, textbox2onglet1.Text, textbox3onglet1.Text, maison.NumPortCom)
-        ' 64 is MsgBoxStyle.Information.
-        MsgBox("Les informations sur la configuration de l'application on été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration de l'application on été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     ''' <summary>
@@ -659,62 +658,62 @@ Partial Public Class configuration
         ' evaluated before ModifierCapteur is called, so values beyond Int32 throw
         ' OverflowException and nothing is saved. A decimal is rounded to even, so 2.5 gives 2
         ' and 3.5 gives 4, and the decimal separator follows the current culture.
-        If Not IsNumeric(textbox3cadre1onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre1onglet2.Text) Then MsgBox("Le timing doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         capteur1.ModifierCapteur(1, textbox1cadre1onglet2.Text, textbox2cadre1onglet2.Text, CInt(textbox3cadre1onglet2.Text), 1)
-        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre2onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre2onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 2.
-        If Not IsNumeric(textbox3cadre2onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre2onglet2.Text) Then MsgBox("Le timing doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         capteur2.ModifierCapteur(2, textbox1cadre2onglet2.Text, textbox2cadre2onglet2.Text, CInt(textbox3cadre2onglet2.Text), 1)
-        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre3onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre3onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 3.
-        If Not IsNumeric(textbox3cadre3onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre3onglet2.Text) Then MsgBox("Le timing doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         capteur3.ModifierCapteur(3, textbox1cadre3onglet2.Text, textbox2cadre3onglet2.Text, CInt(textbox3cadre3onglet2.Text), 1)
-        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre4onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre4onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 4.
-        If Not IsNumeric(textbox3cadre4onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre4onglet2.Text) Then MsgBox("Le timing doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         capteur4.ModifierCapteur(4, textbox1cadre4onglet2.Text, textbox2cadre4onglet2.Text, CInt(textbox3cadre4onglet2.Text), 1)
-        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre5onglet2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre5onglet2.Click
         ' Same conversion rules as frame 1; the first argument matches the frame number, 5.
-        If Not IsNumeric(textbox3cadre5onglet2.Text) Then MsgBox("Le timing doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre5onglet2.Text) Then MsgBox("Le timing doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         capteur5.ModifierCapteur(5, textbox1cadre5onglet2.Text, textbox2cadre5onglet2.Text, CInt(textbox3cadre5onglet2.Text), 1)
-        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du capteur ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre1onglet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre1onglet3.Click
         ' ModifierRelai takes name, pulse length, then description, which differs from the
         ' on-screen order. CInt on the pulse text follows the same rules as in the sensor
         ' handlers.
-        If Not IsNumeric(textbox3cadre1onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre1onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         relais1.ModifierRelai(1, textbox1cadre1onglet3.Text, CInt(textbox3cadre1onglet3.Text), textbox2cadre1onglet3.Text, 1)
-        MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du relais ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre2onglet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre2onglet3.Click
         ' Same argument order and conversion rules as relay 1; the first argument matches the
         ' frame number, 2.
-        If Not IsNumeric(textbox3cadre2onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre2onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         relais2.ModifierRelai(2, textbox1cadre2onglet3.Text, CInt(textbox3cadre2onglet3.Text), textbox2cadre2onglet3.Text, 1)
-        MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du relais ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1cadre3onglet3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1cadre3onglet3.Click
         ' Same argument order and conversion rules as relay 1; the first argument matches the
         ' frame number, 3.
-        If Not IsNumeric(textbox3cadre3onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", 48, "WebDomotic-Configuration") : Exit Sub
+        If Not IsNumeric(textbox3cadre3onglet3.Text) Then MsgBox("La durée d'impulsion doit être un nombre", MsgBoxStyle.Exclamation, "WebDomotic-Configuration") : Exit Sub
         relais3.ModifierRelai(3, textbox1cadre3onglet3.Text, CInt(textbox3cadre3onglet3.Text), textbox2cadre3onglet3.Text, 1)
-        MsgBox("Les informations sur la configuration du relais ont été prises en compte", 64, "WebDomotic-Configuration")
+        MsgBox("Les informations sur la configuration du relais ont été prises en compte", MsgBoxStyle.Information, "WebDomotic-Configuration")
     End Sub
 
     Private Sub bouton1onglet4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton1onglet4.Click
@@ -722,7 +721,7 @@ Partial Public Class configuration
         ' EffacerReleve returns normally.
         Dim relever As New Releve()
         relever.EffacerReleve()
-        MsgBox("Tous les relevés ont été éffacé", 64, "Maintenance de la base")
+        MsgBox("Tous les relevés ont été éffacé", MsgBoxStyle.Information, "Maintenance de la base")
         relever = Nothing
     End Sub
 
@@ -731,7 +730,7 @@ Partial Public Class configuration
         ' follows only if EffacerActionsFaites returns normally.
         Dim act As New BiblioBase.Action()
         act.EffacerActionsFaites()
-        MsgBox("Toutes les action faites ont été effacées", 64, "Maintenance de la base")
+        MsgBox("Toutes les action faites ont été effacées", MsgBoxStyle.Information, "Maintenance de la base")
     End Sub
 
 End Class
