@@ -20,9 +20,7 @@ Public Class ajouttache
     Private Sub ajouttache_Load _
         (ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
-        ' bug 1 fix 1
         cbo_relais.Text = relais1.Nom
-        ' fin bug 1
         cbo_relais.Items.Add(relais1.Nom)
         cbo_relais.Items.Add(relais2.Nom)
         cbo_relais.Items.Add(relais3.Nom)
@@ -43,16 +41,13 @@ Public Class ajouttache
         ' minutes alone set the time. For example, 14:37:12 on that day with 8 and 30 gives
         ' 08:30:00.
         Dim dat As Date = calendrier.Value
-        ' bug 10 fix 2
         dat = dat.AddHours(-dat.Hour)
         dat = dat.AddMinutes(-dat.Minute)
         dat = dat.AddSeconds(-dat.Second)
         dat = dat.AddMilliseconds(-dat.Millisecond)
-        ' fin bug 10
         dat = dat.AddHours(Convert.ToDouble(heures.Value))
         dat = dat.AddMinutes(Convert.ToDouble(minutes.Value))
 
-        ' bug 2 fix 1 
         If cbo_relais.Text = relais1.Nom Then
             quelrelai = 1
         End If
@@ -66,7 +61,6 @@ Public Class ajouttache
         If cbo_relais.SelectedItem = relais3.Nom Then
             quelrelai = 3
         End If
-        ' fin bug 2
         Dim act As New BiblioBase.Action
         ' dat.ToString uses the current culture's date format.
         act.AjouterAction(nom_action.Text, dat.ToString, quelrelai)
