@@ -20,12 +20,12 @@ Partial Class ajouttache
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents minutes As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents Capteurbox As System.Windows.Forms.GroupBox
+    Friend WithEvents Relaisbox As System.Windows.Forms.GroupBox
     Friend WithEvents cbo_relais As System.Windows.Forms.ComboBox
     Friend WithEvents btn_valid As System.Windows.Forms.Button
     Friend WithEvents btn_annul As System.Windows.Forms.Button
     Friend WithEvents calendrier As System.Windows.Forms.DateTimePicker
-    Friend WithEvents dd As System.Windows.Forms.GroupBox
+    Friend WithEvents Actionbox As System.Windows.Forms.GroupBox
     Friend WithEvents nom_action As System.Windows.Forms.TextBox
     'NOTA: el Diseñador de Windows Forms requiere el siguiente procedimiento
     'Se puede modificar utilizando el Diseñador de Windows Forms.  
@@ -40,16 +40,16 @@ Partial Class ajouttache
         Me.Label2 = New System.Windows.Forms.Label()
         Me.heures = New System.Windows.Forms.NumericUpDown()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Capteurbox = New System.Windows.Forms.GroupBox()
+        Me.Relaisbox = New System.Windows.Forms.GroupBox()
         Me.btn_valid = New System.Windows.Forms.Button()
         Me.btn_annul = New System.Windows.Forms.Button()
-        Me.dd = New System.Windows.Forms.GroupBox()
+        Me.Actionbox = New System.Windows.Forms.GroupBox()
         Me.nom_action = New System.Windows.Forms.TextBox()
         Me.GroupBox1.SuspendLayout()
         CType(Me.minutes, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.heures, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Capteurbox.SuspendLayout()
-        Me.dd.SuspendLayout()
+        Me.Relaisbox.SuspendLayout()
+        Me.Actionbox.SuspendLayout()
         Me.SuspendLayout()
         '
         'calendrier
@@ -122,15 +122,15 @@ Partial Class ajouttache
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "à"
         '
-        'Capteurbox
+        'Relaisbox
         '
-        Me.Capteurbox.Controls.Add(Me.cbo_relais)
-        Me.Capteurbox.Location = New System.Drawing.Point(224, 8)
-        Me.Capteurbox.Name = "Capteurbox"
-        Me.Capteurbox.Size = New System.Drawing.Size(192, 104)
-        Me.Capteurbox.TabIndex = 3
-        Me.Capteurbox.TabStop = False
-        Me.Capteurbox.Text = "Relai"
+        Me.Relaisbox.Controls.Add(Me.cbo_relais)
+        Me.Relaisbox.Location = New System.Drawing.Point(224, 8)
+        Me.Relaisbox.Name = "Relaisbox"
+        Me.Relaisbox.Size = New System.Drawing.Size(192, 104)
+        Me.Relaisbox.TabIndex = 3
+        Me.Relaisbox.TabStop = False
+        Me.Relaisbox.Text = "Relai"
         '
         'btn_valid
         '
@@ -148,15 +148,15 @@ Partial Class ajouttache
         Me.btn_annul.TabIndex = 5
         Me.btn_annul.Text = "Annuler"
         '
-        'dd
+        'Actionbox
         '
-        Me.dd.Controls.Add(Me.nom_action)
-        Me.dd.Location = New System.Drawing.Point(8, 120)
-        Me.dd.Name = "dd"
-        Me.dd.Size = New System.Drawing.Size(408, 48)
-        Me.dd.TabIndex = 6
-        Me.dd.TabStop = False
-        Me.dd.Text = "Nom de l'action"
+        Me.Actionbox.Controls.Add(Me.nom_action)
+        Me.Actionbox.Location = New System.Drawing.Point(8, 120)
+        Me.Actionbox.Name = "Actionbox"
+        Me.Actionbox.Size = New System.Drawing.Size(408, 48)
+        Me.Actionbox.TabIndex = 6
+        Me.Actionbox.TabStop = False
+        Me.Actionbox.Text = "Nom de l'action"
         '
         'nom_action
         '
@@ -170,10 +170,10 @@ Partial Class ajouttache
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(426, 199)
-        Me.Controls.Add(Me.dd)
+        Me.Controls.Add(Me.Actionbox)
         Me.Controls.Add(Me.btn_annul)
         Me.Controls.Add(Me.btn_valid)
-        Me.Controls.Add(Me.Capteurbox)
+        Me.Controls.Add(Me.Relaisbox)
         Me.Controls.Add(Me.GroupBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -183,8 +183,8 @@ Partial Class ajouttache
         Me.GroupBox1.ResumeLayout(False)
         CType(Me.minutes, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.heures, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Capteurbox.ResumeLayout(False)
-        Me.dd.ResumeLayout(False)
+        Me.Relaisbox.ResumeLayout(False)
+        Me.Actionbox.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
