@@ -43,63 +43,63 @@ Public Class relevesform
         If comboresolution.SelectedItem = "800*600" Then resolutiony = 600
         If comboresolution.SelectedItem = "1024*768" Then resolutionx = 1024
         If comboresolution.SelectedItem = "1024*768" Then resolutiony = 768
-        Dim nom As Integer
+        Dim numcapteur As Integer
         If opt_capteur1.Checked Then
             graphnomcapteur = opt_capteur1.Text
-            nom = 1
+            numcapteur = 1
         End If
         If opt_capteur2.Checked Then
             graphnomcapteur = opt_capteur2.Text
-            nom = 2
+            numcapteur = 2
         End If
         If opt_capteur3.Checked Then
             graphnomcapteur = opt_capteur3.Text
-            nom = 3
+            numcapteur = 3
         End If
         If opt_capteur4.Checked Then
             graphnomcapteur = opt_capteur4.Text
-            nom = 4
+            numcapteur = 4
         End If
         If opt_capteur5.Checked Then
             graphnomcapteur = opt_capteur5.Text
-            nom = 5
+            numcapteur = 5
         End If
 
-        Dim nombre As Date
+        Dim t_date As Date
         If opt_semaine.Checked Then
             typejour = "S"
-            nombre = Now
+            t_date = Now
             ' Each period reaches one day past its length: today uses yesterday's date, and the
             ' last week goes back 8 days. semaine() and aujourdhui() use the same offsets.
-            nombre = nombre.AddDays(-8)
+            t_date = t_date.AddDays(-8)
         End If
         If opt_aujourdhui.Checked Then
             typejour = "A"
-            nombre = Now
-            nombre = nombre.AddDays(-1)
+            t_date = Now
+            t_date = t_date.AddDays(-1)
         End If
         If opt_mois.Checked Then
             typejour = "M"
-            nombre = Now.Date
+            t_date = Now.Date
 
 
             ' Day+1 days are taken off, so on the 15th the date goes back 16 days, to two days
             ' before the 1st. mois() uses the same arithmetic, so grid and chart agree.
-            nombre = nombre.AddDays(-(nombre.Day + 1))
+            t_date = t_date.AddDays(-(t_date.Day + 1))
         End If
         If opt_jours.Checked Then
             ' The N-days period sends the same type code as today; only the date tells them apart.
             typejour = "A"
-            nombre = Now
+            t_date = Now
             ' With N days the date goes back N+1, so 3 gives 4 days back and 0 gives the same date
             ' as today.
-            nombre = nombre.AddDays(-nbjours.Value - 1)
+            t_date = t_date.AddDays(-nbjours.Value - 1)
         End If
         f.StartPosition = FormStartPosition.CenterScreen
         Dim interface_releve As New Releve
         ' ToShortDateString follows the current culture, so the date string's format depends on
         ' the regional settings.
-        valeurs = interface_releve.Statistiques(nom, typejour, nombre.ToShortDateString)
+        valeurs = interface_releve.Statistiques(numcapteur, typejour, t_date.ToShortDateString)
         f.Show()
     End Sub
     Private Sub opt_aujourdhui_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt_aujourdhui.CheckedChanged
@@ -136,93 +136,93 @@ Public Class relevesform
 
     Private Sub aujourdhui()
 
-        Dim nom As Integer
+        Dim numcapteur As Integer
         Dim t_date As Date
         Dim interface_releve As New Releve
-        If opt_capteur1.Checked Then nom = 1
-        If opt_capteur2.Checked Then nom = 2
-        If opt_capteur3.Checked Then nom = 3
-        If opt_capteur4.Checked Then nom = 4
-        If opt_capteur5.Checked Then nom = 5
+        If opt_capteur1.Checked Then numcapteur = 1
+        If opt_capteur2.Checked Then numcapteur = 2
+        If opt_capteur3.Checked Then numcapteur = 3
+        If opt_capteur4.Checked Then numcapteur = 4
+        If opt_capteur5.Checked Then numcapteur = 5
 
         t_date = Now
         t_date = t_date.AddDays(-1)
-        Dim a As New DataSet
-        a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
+        Dim donnees As DataSet
+        donnees = interface_releve.RecupererTable(numcapteur, t_date.ToShortDateString)
         ' If the DataSet has no table named "releve", the indexer returns Nothing and the grid is
         ' left empty.
-        grid1.DataSource = a.Tables("releve")
-        a.Tables("releve").DefaultView.AllowNew = False
+        grid1.DataSource = donnees.Tables("releve")
+        donnees.Tables("releve").DefaultView.AllowNew = False
     End Sub
     Private Sub semaine()
-        Dim nom As Integer
+        Dim numcapteur As Integer
         Dim t_date As Date
         Dim interface_releve As New Releve
-        If opt_capteur1.Checked Then nom = 1
-        If opt_capteur2.Checked Then nom = 2
-        If opt_capteur3.Checked Then nom = 3
-        If opt_capteur4.Checked Then nom = 4
-        If opt_capteur5.Checked Then nom = 5
+        If opt_capteur1.Checked Then numcapteur = 1
+        If opt_capteur2.Checked Then numcapteur = 2
+        If opt_capteur3.Checked Then numcapteur = 3
+        If opt_capteur4.Checked Then numcapteur = 4
+        If opt_capteur5.Checked Then numcapteur = 5
 
         t_date = Now
         t_date = t_date.AddDays(-8)
-        Dim a As New DataSet
-        a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
-        grid1.DataSource = a.Tables("releve")
-        a.Tables("releve").DefaultView.AllowNew = False
+        Dim donnees As DataSet
+        donnees = interface_releve.RecupererTable(numcapteur, t_date.ToShortDateString)
+        grid1.DataSource = donnees.Tables("releve")
+        donnees.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
     Private Sub mois()
-        Dim nom As Integer
+        Dim numcapteur As Integer
         Dim t_date As Date
         Dim interface_releve As New Releve
-        If opt_capteur1.Checked Then nom = 1
-        If opt_capteur2.Checked Then nom = 2
-        If opt_capteur3.Checked Then nom = 3
-        If opt_capteur4.Checked Then nom = 4
-        If opt_capteur5.Checked Then nom = 5
+        If opt_capteur1.Checked Then numcapteur = 1
+        If opt_capteur2.Checked Then numcapteur = 2
+        If opt_capteur3.Checked Then numcapteur = 3
+        If opt_capteur4.Checked Then numcapteur = 4
+        If opt_capteur5.Checked Then numcapteur = 5
 
         t_date = Now.Date
         t_date = t_date.AddDays(-(t_date.Day + 1))
-        Dim a As New DataSet
-        a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
-        grid1.DataSource = a.Tables("releve")
-        a.Tables("releve").DefaultView.AllowNew = False
+        Dim donnees As DataSet
+        donnees = interface_releve.RecupererTable(numcapteur, t_date.ToShortDateString)
+        grid1.DataSource = donnees.Tables("releve")
+        donnees.Tables("releve").DefaultView.AllowNew = False
     End Sub
 
     Private Sub jours()
-        Dim nom As Integer
+        Dim numcapteur As Integer
         Dim t_date As Date
         Dim interface_releve As New Releve
-        If opt_capteur1.Checked Then nom = 1
-        If opt_capteur2.Checked Then nom = 2
-        If opt_capteur3.Checked Then nom = 3
-        If opt_capteur4.Checked Then nom = 4
-        If opt_capteur5.Checked Then nom = 5
+        If opt_capteur1.Checked Then numcapteur = 1
+        If opt_capteur2.Checked Then numcapteur = 2
+        If opt_capteur3.Checked Then numcapteur = 3
+        If opt_capteur4.Checked Then numcapteur = 4
+        If opt_capteur5.Checked Then numcapteur = 5
 
         t_date = Now
         t_date = t_date.AddDays(-nbjours.Value - 1)
-        Dim a As New DataSet
-        a = interface_releve.RecupererTable(nom, t_date.ToShortDateString)
-        grid1.DataSource = a.Tables("releve")
-        a.Tables("releve").DefaultView.AllowNew = False
+        Dim donnees As DataSet
+        donnees = interface_releve.RecupererTable(numcapteur, t_date.ToShortDateString)
+        grid1.DataSource = donnees.Tables("releve")
+        donnees.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
     Private Sub tous()
-        Dim nom As Integer
+        Dim numcapteur As Integer
         Dim interface_releve As New Releve
-        If opt_capteur1.Checked Then nom = 1
-        If opt_capteur2.Checked Then nom = 2
-        If opt_capteur3.Checked Then nom = 3
-        If opt_capteur4.Checked Then nom = 4
-        If opt_capteur5.Checked Then nom = 5
+        If opt_capteur1.Checked Then numcapteur = 1
+        If opt_capteur2.Checked Then numcapteur = 2
+        If opt_capteur3.Checked Then numcapteur = 3
+        If opt_capteur4.Checked Then numcapteur = 4
+        If opt_capteur5.Checked Then numcapteur = 5
 
-        Dim a As New DataSet
+        Dim donnees As DataSet
         ' This fixed lower bound stands for all readings. Day and month are both 01, so the string
         ' reads the same day-first or month-first.
-        a = interface_releve.RecupererTable(nom, "01/01/2001")
-        grid1.DataSource = a.Tables("releve")
-        a.Tables("releve").DefaultView.AllowNew = False
+        donnees = interface_releve.RecupererTable(numcapteur, "01/01/2001")
+        grid1.DataSource = donnees.Tables("releve")
+        donnees.Tables("releve").DefaultView.AllowNew = False
 
     End Sub
 
