@@ -22,17 +22,17 @@ Partial Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim releves As DataSet = Nothing
-        If typerel = 1 Then releves = capteur.recupcapteurtoday(idcapteur)
-        If typerel = 2 Then releves = capteur.recupcapteursemaine(idcapteur)
-        If typerel = 3 Then releves = capteur.recupcapteurmois(idcapteur)
+        If typerel = 1 Then releves = service.recupcapteurtoday(idcapteur)
+        If typerel = 2 Then releves = service.recupcapteursemaine(idcapteur)
+        If typerel = 3 Then releves = service.recupcapteurmois(idcapteur)
         If releves Is Nothing Then Return
-        Label4.Text = capteur.renvoiscapteur(idcapteur)
+        Label4.Text = service.renvoiscapteur(idcapteur)
         DataGrid1.DataSource = releves.Tables(0)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Label4.Text = "Tâches à faire"
-        DataGrid1.DataSource = capteur.renvoistachesafaire().Tables(0)
+        DataGrid1.DataSource = service.renvoistachesafaire().Tables(0)
     End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click

@@ -2,7 +2,7 @@ Module Module1
     ''' <summary>
     ''' A single service proxy shared by the whole application.
     ''' </summary>
-    Public capteur As New ref.Service1
+    Public service As New ref.Service1
     Public typerel, idcapteur As Integer
 
     ''' <summary>
