@@ -1,7 +1,6 @@
 Imports System.Management
 Public Class ram
     Public taille As Double
-    Private temp As UInt64
     Public Sub New()
         Dim objWMIService As New ManagementClass("Win32_PhysicalMemory")
         Dim objItems As ManagementObjectCollection = objWMIService.GetInstances
@@ -9,8 +8,7 @@ Public Class ram
         ' With no memory instances returned, taille stays 0.
         For Each objItem In objItems
             ' WMI reports Capacity in bytes for each module.
-            temp = objItem("Capacity")
-            taille = taille + temp
+            taille = taille + objItem("Capacity")
         Next
     End Sub
 
