@@ -100,20 +100,20 @@ namespace BiblioBase
 
 			// Each row holds the date in index 0, the relay in index 1 and the action id in index
 			// 2. This is a different order from the query columns.
-			String[,] A = new String[Taille,3];
+			String[,] Tableau = new String[Taille,3];
 
 			//remplir le tableau avec les valeurs lues depuis la base
 			for (int i=0;i<Taille;i++)
 			{
 				// Column 2 of the query is date_action. Column 3 is relai and column 0 is
 				// id_action.
-				A[i,0] = Convert.ToString(Ds.Tables["actions"].Rows[i][2]);
-				A[i,1] = Convert.ToString(Ds.Tables["actions"].Rows[i][3]);
-				A[i,2] = Convert.ToString(Ds.Tables["actions"].Rows[i][0]);
+				Tableau[i,0] = Convert.ToString(Ds.Tables["actions"].Rows[i][2]);
+				Tableau[i,1] = Convert.ToString(Ds.Tables["actions"].Rows[i][3]);
+				Tableau[i,2] = Convert.ToString(Ds.Tables["actions"].Rows[i][0]);
 			}
 
 			//renvoyer le tableau
-			return A;
+			return Tableau;
 		}
 		
 		//mise à jour de la table actions, l'action vient d'être realisée
