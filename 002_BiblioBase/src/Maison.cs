@@ -52,14 +52,14 @@ namespace BiblioBase
 		/// The row is found through the Id field loaded by the constructor, not through a
 		/// parameter. The id itself is rewritten with the same value.
 		/// </summary>
-		public void ModifierMaison(String N, String Util, String Pass, int PortCom)
+		public void ModifierMaison(String Nom, String Util, String Pass, int PortCom)
 		{
 			string sql = "UPDATE Maison SET id_maison=@id, nom_maison=@nom, nom_utilisateur=@util, pass_utilisateur=@pass,port_com=@port WHERE id_maison=@id";
 			ConnexionBase conn = new ConnexionBase();
 
 			SqlDataAdapter Adp = new SqlDataAdapter(sql,conn.Connexion);
 			Adp.SelectCommand.Parameters.AddWithValue("@id", Id ?? "");
-			Adp.SelectCommand.Parameters.AddWithValue("@nom", N ?? "");
+			Adp.SelectCommand.Parameters.AddWithValue("@nom", Nom ?? "");
 			Adp.SelectCommand.Parameters.AddWithValue("@util", Util ?? "");
 			Adp.SelectCommand.Parameters.AddWithValue("@pass", Pass ?? "");
 			Adp.SelectCommand.Parameters.AddWithValue("@port", PortCom);
