@@ -19,9 +19,9 @@ namespace BiblioBase
 		//Constructeur, la Connexion s'initialise à l'instanciation de la classe
 		public ConnexionBase()
 		{
-			//instanciation nouveile di conxion
+			//instanciation d'une nouvelle connexion
 			Connexion = new SqlConnection(ChaineConn);
-			//ouvertre de la connexion.
+			//ouverture de la connexion.
 			Connexion.Open();
 		}
 		//Méthode de fermeture de la connexion
